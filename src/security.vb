@@ -1,0 +1,39 @@
+Imports System
+Imports System.Data
+Imports System.Data.SqlClient
+Public Class Security
+
+    Public Shared usr_id, usr_sno, usr_idno As String
+    Public Shared usr_cname As String
+    Public Shared temp_table As DataSet
+
+    Public Shared Function login_inf(ByRef sno As String) As Boolean
+        Dim ds As DataSet
+        Dim da As SqlDataAdapter
+        Dim cnStr As String = Db.configSections("Renletra")
+        Dim cnSQL As SqlConnection = New SqlConnection(cnStr)
+        Dim sqlstr As String = "SELECT SUBSTRING(WA_EMail, 1, CHARINDEX('@school.example', WA_EMail) - 1) as WA_EMail, WA_SNo, WA_Name, WA_ID FROM dbo.WebAccount WHERE  WA_SNo= @sno"
+
+        da = New SqlDataAdapter(sqlstr, cnSQL)
+        da.SelectCommand.Parameters.AddWithValue("@sno", If(sno, ""))
+        ds = New DataSet
+        da.Fill(ds)
+
+        Security.usr_id = CType(ds.Tables(0).Rows(0).Item(0), String)
+        Security.usr_sno = CType(ds.Tables(0).Rows(0).Item(1), String)
+        Security.usr_cname = CType(ds.Tables(0).Rows(0).Item(2), String)
+        Security.usr_idno = CType(ds.Tables(0).Rows(0).Item(3), String)
+        login_inf = True
+    End Function
+
+    Public Shared Function idno_chk(ByRef idno As String) As Boolean
+
+    End Function
+
+    Public Shared Function dt()
+        Dim today As String
+        today = FormatDateTime(Now, vbShortDate) & " " & FormatDateTime(Now, vbShortTime)
+        Return today
+    End Function
+
+End Class
