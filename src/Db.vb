@@ -1,9 +1,10 @@
+Imports OBSABEX.Security
 Public Class Db
 
     Public Shared Function configSections(ByVal Dbname As String)
         Select Case Dbname
             Case "Security"
-                Return "data source=203.0.113.10;Initial Catalog=Security;Persist Security Info=True;User ID=<db-user>;Password=<db-password>"
+                Return My.Settings.SecurityConnectionString
             Case Else
                 ' Unknown names get this message back instead of a connection string.
                 Return "無此資料庫"

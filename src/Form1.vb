@@ -46,7 +46,7 @@ Public Class Form1
         x = 0
         y = 0
 
-        cn = New SqlConnection("server=203.0.113.10;database=Security;user id=<db_user>;password=<db_password>")
+        cn = New SqlConnection(My.Settings.SecurityConnectionString)
 
         For x = DataGridView2.Rows.Count - 1 To 0 Step -1
             If (Trim(DataGridView2.Rows(x).Cells(1).Value) = Trim(DataGridView2.Rows(x).Cells(2).Value)) Then

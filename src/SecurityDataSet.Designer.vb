@@ -585,3 +585,37 @@ Public Class SecurityDataSet
     
     Public Delegate Sub prog_md5RowChangeEventHandler(ByVal sender As Object, ByVal e As prog_md5RowChangeEvent)
 End Class
+
+Namespace SecurityDataSetTableAdapters
+    
+    '''<summary>
+    '''代表用來擷取資料的連接和命令
+    '''</summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0"),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.ComponentModel.ToolboxItem(true)>  _
+    Partial Public Class prog_md5TableAdapter
+        Inherits System.ComponentModel.Component
+        
+        Private _clearBeforeFill As Boolean
+        
+        <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property ClearBeforeFill() As Boolean
+            Get
+                Return Me._clearBeforeFill
+            End Get
+            Set
+                Me._clearBeforeFill = value
+            End Set
+        End Property
+        
+        <System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overridable Function Fill(ByVal dataTable As SecurityDataSet.prog_md5DataTable) As Integer
+            Dim adapter As System.Data.SqlClient.SqlDataAdapter = New System.Data.SqlClient.SqlDataAdapter("SELECT prog_name, prog_md5 FROM dbo.prog_md5", Global.OBSABEX.My.MySettings.Default.SecurityConnectionString)
+            If (Me.ClearBeforeFill = true) Then
+                dataTable.Clear
+            End If
+            Return adapter.Fill(dataTable)
+        End Function
+    End Class
+End Namespace
