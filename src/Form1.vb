@@ -50,7 +50,7 @@ Public Class Form1
 
         For x = DataGridView2.Rows.Count - 1 To 0 Step -1
             If (Trim(DataGridView2.Rows(x).Cells(1).Value) = Trim(DataGridView2.Rows(x).Cells(2).Value)) Then
-                DataGridView2.Rows.Remove(DataGridView2.Rows(x))
+                Progmd5BindingSource.RemoveAt(x)
             End If
         Next
         total_num = DataGridView2.Rows.Count
