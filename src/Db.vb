@@ -5,6 +5,10 @@ Public Class Db
         Select Case Dbname
             Case "Security"
                 Return My.Settings.SecurityConnectionString
+            Case "Renletra"
+                Return My.Settings.RenletraConnectionString
+            Case "sky"
+                Return My.Settings.skyConnectionString
             Case Else
                 ' Unknown names get this message back instead of a connection string.
                 Return "無此資料庫"

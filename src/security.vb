@@ -27,6 +27,16 @@ Public Class Security
     End Function
 
     Public Shared Function idno_chk(ByRef idno As String) As Boolean
+        ' 身分證字號: a letter (A10 ... Z33, in the order below from 10), 1 or 2, then eight digits;
+        ' the letter's two digits and the nine digits, weighted 1 9 8 7 6 5 4 3 2 1 1, add up to a multiple of 10.
+        Dim letters As String = "ABCDEFGHJKLMNPQRSTUVXYWZIO"
+        If Not idno Like "[A-Z][12]########" Then Return False
+        Dim code As Integer = letters.IndexOf(idno.Chars(0)) + 10
+        Dim sum As Integer = code \ 10 + (code Mod 10) * 9 + Val(idno.Chars(9))
+        For i As Integer = 1 To 8
+            sum += Val(idno.Chars(i)) * (9 - i)
+        Next
+        Return sum Mod 10 = 0
 
     End Function
 

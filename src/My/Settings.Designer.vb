@@ -54,6 +54,26 @@ Namespace My
                 Return CType(Me("SecurityConnectionString"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1;Initial Catalog=Renletra;User ID=obsabex;Password=obsabex")>  _
+        Public ReadOnly Property RenletraConnectionString() As String
+            Get
+                Return CType(Me("RenletraConnectionString"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Provider=SQLOLEDB;Data Source=127.0.0.1;Initial Catalog=sky;User ID=obsabex;Password=obsabex")>  _
+        Public ReadOnly Property skyConnectionString() As String
+            Get
+                Return CType(Me("skyConnectionString"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
