@@ -29,28 +29,32 @@ Module SqlServerStandIn
 
     Private Sub Serve(ByVal client As TcpClient)
         Dim db As SqliteConnection = Nothing
-        Using stream As NetworkStream = client.GetStream()
-            Do
-                Dim type As Byte
-                Dim message As Byte() = ReadMessage(stream, type)
-                If message Is Nothing Then Exit Do
-                Dim reply As New MemoryStream
-                Dim w As New BinaryWriter(reply)
-                Try
-                    Select Case type
-                        Case &H12 : PreLogin(w)
-                        Case &H10 : db = Login(message, w)
-                        Case &H1 : Run(db, Batch(message), Nothing, w, &HFD)
-                        Case &H3 : Rpc(db, message, w)
-                        Case &H6 : Done(w, &HFD, &H20, 0)
-                    End Select
-                Catch ex As Exception
-                    ErrorToken(w, ex.Message)
-                    Done(w, If(type = &H3, &HFE, &HFD), &H2, 0)
-                End Try
-                Send(stream, reply.ToArray())
-            Loop
-        End Using
+        Try
+            Using stream As NetworkStream = client.GetStream()
+                Do
+                    Dim type As Byte
+                    Dim message As Byte() = ReadMessage(stream, type)
+                    If message Is Nothing Then Exit Do
+                    Dim reply As New MemoryStream
+                    Dim w As New BinaryWriter(reply)
+                    Try
+                        Select Case type
+                            Case &H12 : PreLogin(w)
+                            Case &H10 : db = Login(message, w)
+                            Case &H1 : Run(db, Batch(message), Nothing, w, &HFD)
+                            Case &H3 : Rpc(db, message, w)
+                            Case &H6 : Done(w, &HFD, &H20, 0)
+                        End Select
+                    Catch ex As Exception
+                        ErrorToken(w, ex.Message)
+                        Done(w, If(type = &H3, &HFE, &HFD), &H2, 0)
+                    End Try
+                    Send(stream, reply.ToArray())
+                Loop
+            End Using
+        Catch ex As IOException
+            ' The client went away.
+        End Try
         If db IsNot Nothing Then db.Dispose()
         client.Close()
     End Sub
