@@ -1,5 +1,7 @@
 Public Class UpdateTests
 
+    Private ReadOnly form As New OBSABEX.Form1
+
     ' Puts the rows into prog_md5 through the SQL Server stand-in, then runs OBSABEX.exe as a user
     ' does, in a fresh folder (under one more fresh folder) beside the nanyasys stand-in.
     Private Function RunUpdater(ByVal rows As String, ByVal ParamArray localFiles As String()) As String
@@ -23,10 +25,6 @@ Public Class UpdateTests
         Return folder
     End Function
 
-    Private Shared Function Md5(ByVal content As String) As String
-        Return BitConverter.ToString(Global.System.Security.Cryptography.MD5.Create().ComputeHash(Global.System.Text.Encoding.UTF8.GetBytes(content))).Replace("-", "").ToLower()
-    End Function
-
     <Fact>
     Public Sub DownloadsTheOutdatedFilesThenStartsNanyasys()
         Dim blob(249) As Byte
@@ -35,9 +33,9 @@ Public Class UpdateTests
         Next
         Dim hex As String = BitConverter.ToString(blob).Replace("-", "")
         Dim folder As String = RunUpdater(
-            "INSERT INTO prog_md5 VALUES ('same.txt', '" & Md5("kept") & "', X'00');" &
+            "INSERT INTO prog_md5 VALUES ('same.txt', '" & form.getStrMd5Hash("kept") & "', X'00');" &
             "INSERT INTO prog_md5 VALUES ('old.dll', 'differs', X'" & hex & "');" &
-            "INSERT INTO prog_md5 VALUES ('also same.txt', '" & Md5("kept too") & "', X'00');" &
+            "INSERT INTO prog_md5 VALUES ('also same.txt', '" & form.getStrMd5Hash("kept too") & "', X'00');" &
             "INSERT INTO prog_md5 VALUES ('missing.txt', 'is missing', X'4E4557');" &
             "INSERT INTO prog_md5 VALUES ('../outside.txt', 'outside', X'4F5554');",
             "same.txt", "kept", "old.dll", "old", "also same.txt", "kept too")
@@ -50,7 +48,7 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub WithNothingToUpdateStartsNanyasysAtOnce()
-        Dim folder As String = RunUpdater("INSERT INTO prog_md5 VALUES ('same.txt', '" & Md5("kept") & "', X'00');", "same.txt", "kept")
+        Dim folder As String = RunUpdater("INSERT INTO prog_md5 VALUES ('same.txt', '" & form.getStrMd5Hash("kept") & "', X'00');", "same.txt", "kept")
         Assert.Equal("kept", File.ReadAllText(Path.Combine(folder, "same.txt")))
     End Sub
 
