@@ -18,6 +18,7 @@ Public Class Security
         da.SelectCommand.Parameters.AddWithValue("@sno", If(sno, ""))
         ds = New DataSet
         da.Fill(ds)
+        If ds.Tables(0).Rows.Count = 0 Then Return False
 
         Security.usr_id = CType(ds.Tables(0).Rows(0).Item(0), String)
         Security.usr_sno = CType(ds.Tables(0).Rows(0).Item(1), String)

@@ -14,6 +14,7 @@ Public Class SecurityTests
         Assert.Equal("1100123", OBSABEX.Security.usr_sno)
         Assert.Equal("王小明", OBSABEX.Security.usr_cname)
         Assert.Equal("A123456789", OBSABEX.Security.usr_idno)
+        Assert.False(OBSABEX.Security.login_inf("0000000"))
     End Sub
 
     <Fact>
