@@ -86,22 +86,25 @@ Public Class Form1
                 sql = "Select prog_file From prog_md5 Where prog_name = @prog_name"
                 cmd = New SqlCommand(sql, cn)
                 cmd.Parameters.AddWithValue("@prog_name", getstr)
-                cn.Open()
-                dr = cmd.ExecuteReader(CommandBehavior.SequentialAccess)
-                dr.Read()
-                retLen = dr.GetBytes(0, startPos, FileBuf, 0, Len)
-                Do While retLen = Len
-                    w.Write(FileBuf)
-                    w.Flush()
-                    startPos = startPos + Len
+                Try
+                    cn.Open()
+                    dr = cmd.ExecuteReader(CommandBehavior.SequentialAccess)
+                    dr.Read()
                     retLen = dr.GetBytes(0, startPos, FileBuf, 0, Len)
-                Loop
-                w.Write(FileBuf, 0, CInt(retLen))
-                w.Flush()
-                w.Close()
-                fs.Close()
-                dr.Close()
-                cn.Close()
+                    Do While retLen = Len
+                        w.Write(FileBuf)
+                        w.Flush()
+                        startPos = startPos + Len
+                        retLen = dr.GetBytes(0, startPos, FileBuf, 0, Len)
+                    Loop
+                    w.Write(FileBuf, 0, CInt(retLen))
+                    w.Flush()
+                Finally
+                    w.Close()
+                    fs.Close()
+                    If dr IsNot Nothing Then dr.Close()
+                    cn.Close()
+                End Try
                 download_name.Text = getstr '下載動作
                 ProgressBar1.Value = ProgressBar1.Value + 1 ' 進度進行
                 Label_countdata_num.Text = (y + 1).ToString + " / " + total_num.ToString
