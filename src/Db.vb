@@ -16,7 +16,7 @@ Public Class Db
     End Function
 
     Public Shared Function SkyOledbText()
-        Dim strconn As String = CType(configSections("sky"), String)
+        Dim strconn As String = configSections("sky")
         Dim strskymas As String = "select cmp_name from s99_company"
         Dim cnnskylink As OleDb.OleDbConnection = New OleDb.OleDbConnection(strconn) '連結skylink資料庫
         Dim strcmd As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(strskymas, cnnskylink) '建object用以執行查詢員工資料的SQL
@@ -39,8 +39,7 @@ Public Class Db
     ''' </summary>
     Public Shared Function sql_idu(ByVal Dbname As String, ByVal Sql As String)
         Dim connectToSql As New SqlClient.SqlConnection
-        Dim myConnectionString = CType(configSections(Dbname), String)
-        connectToSql.ConnectionString = myConnectionString
+        connectToSql.ConnectionString = configSections(Dbname)
         Dim myCommand As New SqlClient.SqlCommand(Sql, connectToSql)
         Try
             connectToSql.Open()
@@ -58,7 +57,7 @@ Public Class Db
     End Function
 
     Public Shared Function sql_select(ByVal Dbname As String, ByVal Sql As String)
-        Dim connectToSql As New SqlClient.SqlConnection(CType(configSections(Dbname), String))
+        Dim connectToSql As New SqlClient.SqlConnection(configSections(Dbname))
         Dim daSql As New SqlClient.SqlDataAdapter(Sql, connectToSql)
         ' The result stays in TEMP_TABLE after return and is replaced on every call.
         TEMP_TABLE = New DataSet
@@ -73,7 +72,6 @@ Public Class Db
             End If
         Catch ex As Exception
             Return "Exception(錯誤訊息)----   " & ex.ToString
-        Finally
         End Try
     End Function
 End Class
