@@ -1,5 +1,3 @@
-Imports System
-Imports System.Data
 Imports System.Data.SqlClient
 Public Class Security
 
@@ -20,10 +18,10 @@ Public Class Security
         da.Fill(ds)
         If ds.Tables(0).Rows.Count = 0 Then Return False
 
-        Security.usr_id = CType(ds.Tables(0).Rows(0).Item(0), String)
-        Security.usr_sno = CType(ds.Tables(0).Rows(0).Item(1), String)
-        Security.usr_cname = CType(ds.Tables(0).Rows(0).Item(2), String)
-        Security.usr_idno = CType(ds.Tables(0).Rows(0).Item(3), String)
+        Security.usr_id = ds.Tables(0).Rows(0).Item(0)
+        Security.usr_sno = ds.Tables(0).Rows(0).Item(1)
+        Security.usr_cname = ds.Tables(0).Rows(0).Item(2)
+        Security.usr_idno = ds.Tables(0).Rows(0).Item(3)
         login_inf = True
     End Function
 
@@ -42,9 +40,7 @@ Public Class Security
     End Function
 
     Public Shared Function dt()
-        Dim today As String
-        today = FormatDateTime(Now, vbShortDate) & " " & FormatDateTime(Now, vbShortTime)
-        Return today
+        Return FormatDateTime(Now, vbShortDate) & " " & FormatDateTime(Now, vbShortTime)
     End Function
 
 End Class
