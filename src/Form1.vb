@@ -70,11 +70,11 @@ Public Class Form1
 
             For y = 0 To total_num - 1
                 Dim getstr As String = DataGridView2.Rows(y).Cells(0).Value()
-                If Not IsUnderBaseDir("", getstr) Then
+                If Not IsUnderBaseDir(LocalDir, getstr) Then
                     ProgressBar1.Value = ProgressBar1.Value + 1
                     Continue For
                 End If
-                Dim fs As New FileStream("" & getstr, FileMode.Create)
+                Dim fs As New FileStream(LocalDir & getstr, FileMode.Create)
                 Dim w As New BinaryWriter(fs)
                 Dim Len As Integer
                 Dim FileBuf As Byte()
@@ -138,8 +138,8 @@ Public Class Form1
     Function getFileMd5Hash(ByVal filePath As String) As String
         ' Hash the input.
         Dim MD5 As MD5 = MD5.Create()
-        Dim filehash As Byte() = My.Computer.FileSystem.ReadAllBytes(filePath)
-        Dim bytehash As Byte() = MD5.ComputeHash(filehash)
+        Dim filebytes As Byte() = My.Computer.FileSystem.ReadAllBytes(filePath)
+        Dim bytehash As Byte() = MD5.ComputeHash(filebytes)
 
         ' Loop through each byte of the hash and format each one as a hexadecimal string.
         Dim buffer As New StringBuilder()
